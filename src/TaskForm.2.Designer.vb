@@ -1,0 +1,69 @@
+Partial Class TaskForm
+    Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+
+    Friend WithEvents cmbWhatList As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbToDo As System.Windows.Forms.ComboBox
+    Friend WithEvents lblTaskStatus As System.Windows.Forms.Label
+    Friend WithEvents txtTaskStatus As System.Windows.Forms.TextBox
+    Friend WithEvents txtTaskSubStatus As System.Windows.Forms.TextBox
+    Friend WithEvents lblMasterPower As System.Windows.Forms.Label
+    Friend WithEvents lblDepTask As System.Windows.Forms.Label
+    Friend WithEvents cmbDepTask As System.Windows.Forms.ComboBox
+    Friend WithEvents optTaskNone As System.Windows.Forms.RadioButton
+    Friend WithEvents optTaskMaster As System.Windows.Forms.RadioButton
+    Friend WithEvents optTaskAll As System.Windows.Forms.RadioButton
+    Friend WithEvents lblTaskName As System.Windows.Forms.Label
+    Friend WithEvents lblEnvironment As System.Windows.Forms.Label
+    Friend WithEvents lblTaskProject As System.Windows.Forms.Label
+    Friend WithEvents lblTaskType As System.Windows.Forms.Label
+    Friend WithEvents lblPriority As System.Windows.Forms.Label
+    Friend WithEvents lblCompileQueue As System.Windows.Forms.Label
+    Friend WithEvents lblResources As System.Windows.Forms.Label
+    Friend WithEvents lblRelease As System.Windows.Forms.Label
+    Friend WithEvents lblDepartment As System.Windows.Forms.Label
+    Friend WithEvents lblErrTaskName As System.Windows.Forms.Label
+    Friend WithEvents lblErrTaskProject As System.Windows.Forms.Label
+    Friend WithEvents lblErrTaskType As System.Windows.Forms.Label
+    Friend WithEvents txtTaskName As System.Windows.Forms.TextBox
+    Friend WithEvents cmbEnvironment As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbTaskProject As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbTaskType As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbPriority As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbCompileQueue As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbResources As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbRelease As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbDepartment As System.Windows.Forms.ComboBox
+    Friend WithEvents lblReportedBy As System.Windows.Forms.Label
+    Friend WithEvents lblEntered As System.Windows.Forms.Label
+    Friend WithEvents lblDelivery As System.Windows.Forms.Label
+    Friend WithEvents lblActualHrs As System.Windows.Forms.Label
+    Friend WithEvents lblSecurity As System.Windows.Forms.Label
+    Friend WithEvents lblReference As System.Windows.Forms.Label
+    Friend WithEvents cmbReportedBy As System.Windows.Forms.ComboBox
+    Friend WithEvents txtEntered As System.Windows.Forms.TextBox
+    Friend WithEvents txtDelivery As System.Windows.Forms.TextBox
+    Friend WithEvents txtActualHrs As System.Windows.Forms.TextBox
+    Friend WithEvents cmbSecurity As System.Windows.Forms.ComboBox
+    Friend WithEvents txtReference As System.Windows.Forms.TextBox
+    Friend WithEvents frmToHandleBy As System.Windows.Forms.GroupBox
+    Friend WithEvents optTeam As System.Windows.Forms.RadioButton
+    Friend WithEvents optEmployeeFunction As System.Windows.Forms.RadioButton
+    Friend WithEvents optUsercode As System.Windows.Forms.RadioButton
+    Friend WithEvents optNotAssigned As System.Windows.Forms.RadioButton
+    Friend WithEvents optItIsMine As System.Windows.Forms.RadioButton
+    Friend WithEvents chkInformByEmail As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbHandle As System.Windows.Forms.ComboBox
+    Friend WithEvents lblApprBy As System.Windows.Forms.Label
+    Friend WithEvents lblApproved1 As System.Windows.Forms.Label
+    Friend WithEvents lblApproved2 As System.Windows.Forms.Label
+    Friend WithEvents lblApproved3 As System.Windows.Forms.Label
+    Friend WithEvents lblApproved4 As System.Windows.Forms.Label
+    Friend WithEvents txtApproved1 As System.Windows.Forms.Label
+    Friend WithEvents txtApproved2 As System.Windows.Forms.Label
+    Friend WithEvents txtApproved3 As System.Windows.Forms.Label
+    Friend WithEvents txtApproved4 As System.Windows.Forms.Label
+    Friend WithEvents frmInfo As System.Windows.Forms.GroupBox
+    Friend WithEvents txtInformation As System.Windows.Forms.TextBox
+#End Region 
+End Class
