@@ -216,11 +216,11 @@ Partial Friend Class TaskForm
 	
 	
 	
-	Private Sub txtActualHrs_Change()
+	Private Sub txtActualHrs_Change() Handles txtActualHrs.TextChanged
 		SetChanged(True)
 	End Sub
 	
-	Private Sub txtActualHrs_LostFocus()
+	Private Sub txtActualHrs_LostFocus() Handles txtActualHrs.LostFocus
 		If Not IsValidInt(txtActualHrs.Text, False, 0) Then
 			VB.MsgBox(lblActualHrs.Text & ": Invalid value", MsgBoxStyle.Critical, "Error")
 			' Focus is sent back so the field cannot be left holding a value IsValidInt rejects.
@@ -228,23 +228,23 @@ Partial Friend Class TaskForm
 		End If
 	End Sub
 	
-	Private Sub cmbCompileQueue_DropDown()
+	Private Sub cmbCompileQueue_DropDown() Handles cmbCompileQueue.DropDown
 		' The list is filled from the server only while its Tag still holds CBTag_Initial.
 		If cmbCompileQueue.Tag = CBTag_Initial Then
 			FillComboList(cmbCompileQueue, "COMPILE-QUEUE", True, True)
 		End If
 	End Sub
 	
-	Private Sub cmbCompileQueue_Change()
+	Private Sub cmbCompileQueue_Change() Handles cmbCompileQueue.TextChanged
 		SetChanged(True)
 	End Sub
 	
 	
-	Private Sub txtDelivery_Change()
+	Private Sub txtDelivery_Change() Handles txtDelivery.TextChanged
 		SetChanged(True)
 	End Sub
 	
-	Private Sub txtDelivery_LostFocus()
+	Private Sub txtDelivery_LostFocus() Handles txtDelivery.LostFocus
 		Dim ComposeDate As Date
 		
 		' An empty date is accepted as is. A parsed date is rewritten in the current culture's
@@ -258,21 +258,21 @@ Partial Friend Class TaskForm
 		End If
 	End Sub
 	
-    Private Sub cmbDepartment_DropDown()
+    Private Sub cmbDepartment_DropDown() Handles cmbDepartment.DropDown
         If cmbDepartment.Tag = CBTag_Initial Then
             FillComboList(cmbDepartment, "DEPARTMENT", True, True)
         End If
     End Sub
 	
-	Private Sub cmbDepartment_Change()
+	Private Sub cmbDepartment_Change() Handles cmbDepartment.TextChanged
 		SetChanged(True)
 	End Sub
 	
-	Private Sub txtEntered_Change()
+	Private Sub txtEntered_Change() Handles txtEntered.TextChanged
 		SetChanged(True)
 	End Sub
 	
-	Private Sub txtEntered_LostFocus()
+	Private Sub txtEntered_LostFocus() Handles txtEntered.LostFocus
         Dim ComposeDate As Date
 
         If txtEntered.Text = "" Then Exit Sub
@@ -284,114 +284,114 @@ Partial Friend Class TaskForm
         End If
     End Sub
 	
-	Private Sub cmbEnvironment_DropDown()
+	Private Sub cmbEnvironment_DropDown() Handles cmbEnvironment.DropDown
 		If cmbEnvironment.Tag = CBTag_Initial Then
 			FillComboList(cmbEnvironment, "RIS-VERSION", txtTaskStatus.Text <> "SOLVED", True)
 		End If
 	End Sub
 	
-	Private Sub cmbEnvironment_Change()
+	Private Sub cmbEnvironment_Change() Handles cmbEnvironment.TextChanged
 		SetChanged(True)
 	End Sub
 	
-	Private Sub cmbSeverity_DropDown()
+	Private Sub cmbSeverity_DropDown() Handles cmbSeverity.DropDown
 		If cmbSeverity.Tag = CBTag_Initial Then
 			FillComboList(cmbSeverity, "SEVERITY", True, True)
 		End If
 	End Sub
 	
-	Private Sub cmbSeverity_Change()
+	Private Sub cmbSeverity_Change() Handles cmbSeverity.TextChanged
 		SetChanged(True)
 	End Sub
 	
-	Private Sub cmbProbability_DropDown()
+	Private Sub cmbProbability_DropDown() Handles cmbProbability.DropDown
 		If cmbProbability.Tag = CBTag_Initial Then
 			FillComboList(cmbProbability, "PROBABILITY", True, True)
 		End If
 	End Sub
 	
-	Private Sub cmbProbability_Change()
+	Private Sub cmbProbability_Change() Handles cmbProbability.TextChanged
 		SetChanged(True)
 	End Sub
 	
-	Private Sub cmbPriority_DropDown()
+	Private Sub cmbPriority_DropDown() Handles cmbPriority.DropDown
 		If cmbPriority.Tag = CBTag_Initial Then
 			FillComboList(cmbPriority, "PRIORITY", True, True)
 		End If
 	End Sub
 	
-	Private Sub cmbPriority_Change()
+	Private Sub cmbPriority_Change() Handles cmbPriority.TextChanged
 		SetChanged(True)
 	End Sub
 	
-	Private Sub txtReference_Change()
+	Private Sub txtReference_Change() Handles txtReference.TextChanged
 		SetChanged(True)
 	End Sub
-	Private Sub cmbRelease_DropDown()
+	Private Sub cmbRelease_DropDown() Handles cmbRelease.DropDown
 		If cmbRelease.Tag = CBTag_Initial Then
 			FillComboList(cmbRelease, "SOLVED-IN-RELEASE", True, True)
 		End If
 	End Sub
 	
-	Private Sub cmbRelease_Change()
+	Private Sub cmbRelease_Change() Handles cmbRelease.TextChanged
 		SetChanged(True)
 	End Sub
 	
-	Private Sub cmbReportedBy_DropDown()
+	Private Sub cmbReportedBy_DropDown() Handles cmbReportedBy.DropDown
 		If cmbReportedBy.Tag = CBTag_Initial Then
 			FillComboList(cmbReportedBy, "ANNOUNCED", True, True)
 		End If
 	End Sub
 	
-	Private Sub cmbReportedBy_Change()
+	Private Sub cmbReportedBy_Change() Handles cmbReportedBy.TextChanged
 		SetChanged(True)
 	End Sub
 	
-	Private Sub cmbResources_DropDown()
+	Private Sub cmbResources_DropDown() Handles cmbResources.DropDown
 		If cmbResources.Tag = CBTag_Initial Then
 			FillComboList(cmbResources, "RESOURCE-DEF", True, True)
 		End If
 	End Sub
 	
-	Private Sub cmbResources_Change()
+	Private Sub cmbResources_Change() Handles cmbResources.TextChanged
 		SetChanged(True)
 	End Sub
 	
 	
-	Private Sub cmbSecurity_DropDown()
+	Private Sub cmbSecurity_DropDown() Handles cmbSecurity.DropDown
 		If cmbSecurity.Tag = CBTag_Initial Then
 			FillComboList(cmbSecurity, "EMPLOYEE-FUNCTION", True, True)
 		End If
 	End Sub
 	
-	Private Sub cmbSecurity_Change()
+	Private Sub cmbSecurity_Change() Handles cmbSecurity.TextChanged
 		SetChanged(True)
 	End Sub
 	
-	Private Sub txtTaskName_Change()
+	Private Sub txtTaskName_Change() Handles txtTaskName.TextChanged
 		SetChanged(True)
 	End Sub
 	
-    Private Sub cmbTaskProject_DropDown()
+    Private Sub cmbTaskProject_DropDown() Handles cmbTaskProject.DropDown
         If cmbTaskProject.Tag = CBTag_Initial Then
             FillComboList(cmbTaskProject, "PROJECT", True, False)
         End If
     End Sub
 
-	Private Sub cmbTaskProject_Change()
+	Private Sub cmbTaskProject_Change() Handles cmbTaskProject.TextChanged
 		If lblErrTaskProject.Visible Then
 			lblErrTaskProject.ForeColor = System.Drawing.Color.Black
 		End If
 		SetChanged(True)
 	End Sub
 
-    Private Sub cmbTaskType_DropDown()
+    Private Sub cmbTaskType_DropDown() Handles cmbTaskType.DropDown
         If cmbTaskType.Tag = CBTag_Initial Then
             FillComboList(cmbTaskType, "PROBLEM-TYPE", True, False)
         End If
     End Sub
 
-    Private Sub cmbTaskType_Change()
+    Private Sub cmbTaskType_Change() Handles cmbTaskType.TextChanged
 		If lblErrTaskType.Visible Then
 			lblErrTaskType.ForeColor = System.Drawing.Color.Black
 		End If
@@ -433,7 +433,7 @@ Partial Friend Class TaskForm
 		SetChanged(True)
 	End Sub
 	
-	Private Sub optItIsMine_Click()
+	Private Sub optItIsMine_Click() Handles optItIsMine.Click
 		If Not bNewTask Then
 			Dim sts As YesNoCancel
 			
@@ -496,7 +496,7 @@ Partial Friend Class TaskForm
 	End Sub
 	
 	
-	Private Sub optEmployeeFunction_Click()
+	Private Sub optEmployeeFunction_Click() Handles optEmployeeFunction.Click
 		
 		lblHandle.Text = optEmployeeFunction.Text
 		SetListToHandle(ToHandle_EmpFunc)
@@ -505,7 +505,7 @@ Partial Friend Class TaskForm
 		SetChanged(True)
 	End Sub
 	
-	Private Sub optNotAssigned_Click()
+	Private Sub optNotAssigned_Click() Handles optNotAssigned.Click
 		
 		lblHandle.Text = ""
 		SetListToHandle(ToHandle_NotAssigned)
@@ -516,7 +516,7 @@ Partial Friend Class TaskForm
 		SetChanged(True)
 	End Sub
 	
-	Private Sub optTeam_Click()
+	Private Sub optTeam_Click() Handles optTeam.Click
 		lblHandle.Text = optTeam.Text
 		SetListToHandle(ToHandle_Team)
 		cmbHandle.Enabled = True
@@ -524,29 +524,29 @@ Partial Friend Class TaskForm
 	End Sub
 	
 	
-	Private Sub optUsercode_Click()
+	Private Sub optUsercode_Click() Handles optUsercode.Click
 		lblHandle.Text = optUsercode.Text
 		SetListToHandle(ToHandle_Usercode)
 		cmbHandle.Enabled = True
 		SetChanged(True)
 	End Sub
 	
-	Private Sub chkInformByEmail_Click()
+	Private Sub chkInformByEmail_Click() Handles chkInformByEmail.Click
 		SetChanged(True)
 	End Sub
 	
-	Private Sub cmbHandle_DropDown()
+	Private Sub cmbHandle_DropDown() Handles cmbHandle.DropDown
 		If cmbHandle.Tag = CBTag_Initial Then
 			FillComboList(cmbHandle, curHandle, True, True)
 		End If
 	End Sub
 	
-	Private Sub cmbHandle_Change()
+	Private Sub cmbHandle_Change() Handles cmbHandle.TextChanged
 		SetChanged(True)
 	End Sub
 	
 	
-	Private Sub optTaskAll_Click()
+	Private Sub optTaskAll_Click() Handles optTaskAll.Click
 		StartWait()
 		
 		FillComboListFromMacro(cmbDepTask, "NOT STATUS(SOLVED)", True)
@@ -555,7 +555,7 @@ Partial Friend Class TaskForm
 		EndWait()
 	End Sub
 	
-	Private Sub optTaskMaster_Click()
+	Private Sub optTaskMaster_Click() Handles optTaskMaster.Click
 		StartWait()
 		
 		FillComboListFromMacro(cmbDepTask, "MASTER() AND NOT STATUS(SOLVED)", True)
@@ -564,7 +564,7 @@ Partial Friend Class TaskForm
 		EndWait()
 	End Sub
 	
-	Private Sub optTaskNone_Click()
+	Private Sub optTaskNone_Click() Handles optTaskNone.Click
 		
 		' The single entry is built from row 0 of fmtTaskDep, as name and information joined by a
 		' space.
@@ -573,7 +573,7 @@ Partial Friend Class TaskForm
 		
 	End Sub
 	
-	Private Sub cmbDepTask_Click()
+	Private Sub cmbDepTask_Click() Handles cmbDepTask.Click
 		
 		' A pick from the list is handled the same way as typed text, so it also marks the form
 		' changed.
@@ -581,7 +581,7 @@ Partial Friend Class TaskForm
 		
 	End Sub
 	
-	Private Sub cmbDepTask_Change()
+	Private Sub cmbDepTask_Change() Handles cmbDepTask.TextChanged
 		If lblErrTaskProject.Visible Then
 			lblErrTaskProject.ForeColor = System.Drawing.Color.Black
 		End If
@@ -589,7 +589,7 @@ Partial Friend Class TaskForm
 	End Sub
 	
 	
-	Private Sub cmbWhatList_GotFocus()
+	Private Sub cmbWhatList_GotFocus() Handles cmbWhatList.GotFocus
 		' A single item means the list has not been filled yet. It is filled on first focus and
 		' the first entry is selected.
 		If cmbWhatList.Items.Count = 1 Then
@@ -601,7 +601,7 @@ Partial Friend Class TaskForm
 		End If
 	End Sub
 	
-	Private Sub cmbWhatList_Change()
+	Private Sub cmbWhatList_Change() Handles cmbWhatList.TextChanged
 		RefreshToDo()
 	End Sub
 End Class

@@ -10,4 +10,23 @@ Public Class FieldCheckTests
         Assert.True(form.IsValidInt("-1", True))
         Assert.False(form.IsValidInt("abc"))
     End Sub
+
+    <Fact>
+    Sub LeavingAFieldChecksItAndTypingEnablesApply()
+        Dim form = Start("T0001")
+        Assert.False(form.cmdApply.Enabled)
+        form.txtActualHrs.Text = "abc"
+        Assert.True(form.cmdApply.Enabled)
+        Raise(form.txtActualHrs, "LostFocus")
+        Assert.Equal("Effort estimated: Invalid value", Messages(0))
+        Messages.Clear()
+        form.txtEntered.Text = "2026-13-45"
+        Raise(form.txtEntered, "LostFocus")
+        Assert.Equal("Entered: Invalid date", Messages(0))
+        Messages.Clear()
+        form.txtDelivery.Text = "2027-01-31"
+        Raise(form.txtDelivery, "LostFocus")
+        Assert.DoesNotContain("Delivery: Invalid date", Messages)
+        Assert.Equal(New Date(2027, 1, 31).ToString("d"), form.txtDelivery.Text)
+    End Sub
 End Class
