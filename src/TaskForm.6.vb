@@ -235,7 +235,7 @@ Partial Friend Class TaskForm
 		End If
 	End Sub
 	
-	Private Sub cmbCompileQueue_Change() Handles cmbCompileQueue.TextChanged
+	Private Sub cmbCompileQueue_Change() Handles cmbCompileQueue.TextChanged, cmbCompileQueue.SelectedIndexChanged
 		SetChanged(True)
 	End Sub
 	
@@ -264,7 +264,7 @@ Partial Friend Class TaskForm
         End If
     End Sub
 	
-	Private Sub cmbDepartment_Change() Handles cmbDepartment.TextChanged
+	Private Sub cmbDepartment_Change() Handles cmbDepartment.TextChanged, cmbDepartment.SelectedIndexChanged
 		SetChanged(True)
 	End Sub
 	
@@ -290,7 +290,7 @@ Partial Friend Class TaskForm
 		End If
 	End Sub
 	
-	Private Sub cmbEnvironment_Change() Handles cmbEnvironment.TextChanged
+	Private Sub cmbEnvironment_Change() Handles cmbEnvironment.TextChanged, cmbEnvironment.SelectedIndexChanged
 		SetChanged(True)
 	End Sub
 	
@@ -300,7 +300,7 @@ Partial Friend Class TaskForm
 		End If
 	End Sub
 	
-	Private Sub cmbSeverity_Change() Handles cmbSeverity.TextChanged
+	Private Sub cmbSeverity_Change() Handles cmbSeverity.TextChanged, cmbSeverity.SelectedIndexChanged
 		SetChanged(True)
 	End Sub
 	
@@ -310,7 +310,7 @@ Partial Friend Class TaskForm
 		End If
 	End Sub
 	
-	Private Sub cmbProbability_Change() Handles cmbProbability.TextChanged
+	Private Sub cmbProbability_Change() Handles cmbProbability.TextChanged, cmbProbability.SelectedIndexChanged
 		SetChanged(True)
 	End Sub
 	
@@ -320,7 +320,7 @@ Partial Friend Class TaskForm
 		End If
 	End Sub
 	
-	Private Sub cmbPriority_Change() Handles cmbPriority.TextChanged
+	Private Sub cmbPriority_Change() Handles cmbPriority.TextChanged, cmbPriority.SelectedIndexChanged
 		SetChanged(True)
 	End Sub
 	
@@ -333,7 +333,7 @@ Partial Friend Class TaskForm
 		End If
 	End Sub
 	
-	Private Sub cmbRelease_Change() Handles cmbRelease.TextChanged
+	Private Sub cmbRelease_Change() Handles cmbRelease.TextChanged, cmbRelease.SelectedIndexChanged
 		SetChanged(True)
 	End Sub
 	
@@ -343,7 +343,7 @@ Partial Friend Class TaskForm
 		End If
 	End Sub
 	
-	Private Sub cmbReportedBy_Change() Handles cmbReportedBy.TextChanged
+	Private Sub cmbReportedBy_Change() Handles cmbReportedBy.TextChanged, cmbReportedBy.SelectedIndexChanged
 		SetChanged(True)
 	End Sub
 	
@@ -353,7 +353,7 @@ Partial Friend Class TaskForm
 		End If
 	End Sub
 	
-	Private Sub cmbResources_Change() Handles cmbResources.TextChanged
+	Private Sub cmbResources_Change() Handles cmbResources.TextChanged, cmbResources.SelectedIndexChanged
 		SetChanged(True)
 	End Sub
 	
@@ -364,7 +364,7 @@ Partial Friend Class TaskForm
 		End If
 	End Sub
 	
-	Private Sub cmbSecurity_Change() Handles cmbSecurity.TextChanged
+	Private Sub cmbSecurity_Change() Handles cmbSecurity.TextChanged, cmbSecurity.SelectedIndexChanged
 		SetChanged(True)
 	End Sub
 	
@@ -378,7 +378,7 @@ Partial Friend Class TaskForm
         End If
     End Sub
 
-	Private Sub cmbTaskProject_Change() Handles cmbTaskProject.TextChanged
+	Private Sub cmbTaskProject_Change() Handles cmbTaskProject.TextChanged, cmbTaskProject.SelectedIndexChanged
 		If lblErrTaskProject.Visible Then
 			lblErrTaskProject.ForeColor = System.Drawing.Color.Black
 		End If
@@ -391,7 +391,7 @@ Partial Friend Class TaskForm
         End If
     End Sub
 
-    Private Sub cmbTaskType_Change() Handles cmbTaskType.TextChanged
+    Private Sub cmbTaskType_Change() Handles cmbTaskType.TextChanged, cmbTaskType.SelectedIndexChanged
 		If lblErrTaskType.Visible Then
 			lblErrTaskType.ForeColor = System.Drawing.Color.Black
 		End If
@@ -601,7 +601,7 @@ Partial Friend Class TaskForm
 		End If
 	End Sub
 	
-	Private Sub cmbWhatList_Change() Handles cmbWhatList.TextChanged
+	Private Sub cmbWhatList_Change() Handles cmbWhatList.TextChanged, cmbWhatList.SelectedIndexChanged
 		RefreshToDo()
 	End Sub
 End Class

@@ -9,7 +9,7 @@ Partial Friend Class TaskForm
 		Cancel = -1
 	End Enum
 	
-	Private Sub cmbToDo_Change() Handles cmbToDo.TextChanged
+	Private Sub cmbToDo_Change() Handles cmbToDo.TextChanged, cmbToDo.SelectedIndexChanged
 		Dim sNameCmb As String
 		Dim sNameTxt As String
 		'Only if the name is really changed.
