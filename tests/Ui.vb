@@ -25,11 +25,13 @@ Friend Module Ui
         form.bNewTask = name Is Nothing
         form.Show()
         If name IsNot Nothing Then
-            ' The runner's own arguments stand where /U name would: the rest of /U's branch of the load.
+            ' The runner's own arguments give the load no name; the rest of /U's branch follows with this one.
             form.PutString("TaskName", name)
-            If form.CallFunction("_cmd_Property", "Task") = TaskMnt.TaskForm.YesNoCancel.Yes Then CallPrivate(form, "RefreshForm")
-            form.SetChanged(False)
-            Messages.Clear()
+            If form.CallFunction("_cmd_Property", "Task") = TaskMnt.TaskForm.YesNoCancel.Yes Then
+                CallPrivate(form, "RefreshForm")
+                form.SetChanged(False)
+                Messages.Clear()
+            End If
         End If
         Return form
     End Function
@@ -41,9 +43,26 @@ Friend Module Ui
         MyProject.Forms.SiteForm = Nothing
     End Sub
 
+    ' The stored task of that name, as the back end keeps it in the data file.
+    Function StoredTask(ByVal name As String) As Xml.Linq.XElement
+        Return Xml.Linq.XElement.Load(DataFile).Elements("Task").FirstOrDefault(Function(t) t.@TaskName = name)
+    End Function
+
     Function CallPrivate(ByVal target As Object, ByVal method As String, ByVal ParamArray args() As Object) As Object
         Return target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
     End Function
+
+    ' Clicks the button as the user does, taking the focus first.
+    Sub Click(ByVal button As Object)
+        button.Focus()
+        button.PerformClick()
+    End Sub
+
+    ' Drops the list down and picks the item, as the user does.
+    Sub Pick(ByVal box As ComboBox, ByVal item As String)
+        Raise(box, "DropDown")
+        box.SelectedIndex = box.Items.IndexOf(item)
+    End Sub
 
     ' Raises a control's event the way Windows Forms does: "DropDown", "GotFocus", "LostFocus".
     Sub Raise(ByVal control As Control, ByVal eventName As String)
