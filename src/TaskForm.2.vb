@@ -58,7 +58,7 @@ Partial Friend Class TaskForm
 			infoBlock = Val(objRfW.GetValue("InfoBlock"))
 			' For example, an InfoBlock of 150 gives 2 full rows and a partial row of 6
 			' characters.
-			j = infoBlock / 72
+			j = infoBlock \ 72
 			For i = 0 To j - 1
 				var1 = objRfW.GetTabValue("InfoDataB", "InfoText", i, False)
 				' Full rows are padded back to 72 with spaces so that the text offsets stay
@@ -106,7 +106,7 @@ Partial Friend Class TaskForm
 			' Full 5904-character blocks are sent first, and the loop stops at the first PutInfo
 			' that returns 0.
 			Do While (k < maxK) And (L = False)
-				objRfW.SettValue("InfoLength", infoSize.ToString)
+				objRfW.SetValue("InfoLength", infoSize.ToString)
 				objRfW.SetValue("InfoOffset", offset.ToString)
 				i = 0
 				Do 

@@ -72,8 +72,8 @@ Partial Friend Class TaskForm
 		MyPrinter.Print(TAB(18), lblPriority.Text, TAB(54), cmbPriority.Text)
 		MyPrinter.Print(TAB(18), lblResources.Text, TAB(54), cmbResources.Text)
 		MyPrinter.Print()
-		MyPrinter.Print(TAB(18), lblEntered.Text, TAB(54), FormatDate(txtEntered.Text))
-		MyPrinter.Print(TAB(18), lblDelivery.Text, TAB(54), FormatDate(txtDelivery.Text))
+		MyPrinter.Print(TAB(18), lblEntered.Text, TAB(54), txtEntered.Text)
+		MyPrinter.Print(TAB(18), lblDelivery.Text, TAB(54), txtDelivery.Text)
 		MyPrinter.Print(TAB(18), lblActualHrs.Text, TAB(54), txtActualHrs.Text)
 		MyPrinter.Print()
 		If optNotAssigned.Checked Then
@@ -85,7 +85,7 @@ Partial Friend Class TaskForm
 		ElseIf optTeam.Checked Then 
 			MyPrinter.Print(TAB(18), frmToHandleBy.Text, TAB(54), optTeam.Text & "  " & cmbHandle.Text)
 		End If
-		MyPrinter.Print(TAB(18), chkInformByEmail.Text, TAB(54), YesNo(chkInformByEmail.Checked))
+		MyPrinter.Print(TAB(18), chkInformByEmail.Text, TAB(54), YesNo(chkInformByEmail.CheckState))
 		
 		MyPrinter.Print()
 		
