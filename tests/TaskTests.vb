@@ -36,11 +36,11 @@ Public Class TaskTests
         form.txtInformation.Text = "Export crashes" & vbCrLf & "on empty lists"
         Click(form.cmdApply)
         Assert.Empty(Messages)
-        Assert.Equal("T0003", form.txtTaskName.Text)
+        Assert.Equal("T0004", form.txtTaskName.Text)
         Assert.Equal("ENTERED", form.txtTaskStatus.Text)
         Assert.Equal("Apply", form.cmdApply.Text)
-        Assert.Equal("SURE Tasks - T0003", form.Text)
-        Dim task = StoredTask("T0003")
+        Assert.Equal("SURE Tasks - T0004", form.Text)
+        Dim task = StoredTask("T0004")
         Assert.Equal("PORTAL", task.@ProjectName)
         Assert.Equal("Export crashes", task.@Text80_1)
     End Sub
