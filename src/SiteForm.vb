@@ -684,9 +684,10 @@ Public Class SiteForm
     End Sub
 
     ''' <summary>
-    ''' Closing hides the dialog without checking the fields.
+    ''' Closing hides the dialog without checking the fields: the user's close is cancelled.
     ''' </summary>
-    Private Sub OnCancel() Handles Me.FormClosed
+    Private Sub OnCancel(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        e.Cancel = (e.CloseReason = CloseReason.UserClosing)
         Hide()
         TaskForm.Focus()
     End Sub

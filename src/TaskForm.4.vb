@@ -58,22 +58,7 @@ Partial Friend Class TaskForm
         cmbWhatList.Items.Add("The selected task")
         cmbWhatList.SelectedIndex = 0
 
-        optDescription.Checked = True
-        txtDescription = ""
-        bDescriptionChanged = False
-        bDescriptionLoaded = False
-        txtSolution = ""
-        bSolutionChanged = False
-        bSolutionLoaded = False
-        txtDocumentation = ""
-        bDocumentationChanged = False
-        bDocumentationLoaded = False
-        txtReminder = ""
-        bReminderChanged = False
-        bReminderLoaded = False
-        ' Each information text starts empty, unchanged and not loaded, so nothing is saved or
-        ' reused from a previous task.
-        bReminderFirstFocus = True
+        ResetInfo()
 
         bMaster = False
         bPower = False
@@ -94,6 +79,26 @@ Partial Friend Class TaskForm
         bFormSetUp = False
     End Sub
 
+    Private Sub ResetInfo()
+        curInfo = ""
+        optDescription.Checked = True
+        txtDescription = ""
+        bDescriptionChanged = False
+        bDescriptionLoaded = False
+        txtSolution = ""
+        bSolutionChanged = False
+        bSolutionLoaded = False
+        txtDocumentation = ""
+        bDocumentationChanged = False
+        bDocumentationLoaded = False
+        txtReminder = ""
+        bReminderChanged = False
+        bReminderLoaded = False
+        ' Each information text starts empty, unchanged and not loaded, so nothing is saved or
+        ' reused from a previous task.
+        bReminderFirstFocus = True
+    End Sub
+
     Private Sub RefreshFormNew()
 
         Dim nTabSize As Int32
@@ -102,6 +107,7 @@ Partial Friend Class TaskForm
 
         bNewTask = True
         SetFormCaption("New task")
+        ResetInfo()
 
         cmbToDo.SelectedIndex = -1
         cmbToDo.Text = ""
@@ -344,6 +350,7 @@ Partial Friend Class TaskForm
             End If
             FillComboListSingleValue(cmbDepTask, masterTask, True)
         Else
+            masterTask = ""
             FillComboListSingleValue(cmbDepTask, "", True)
         End If
 

@@ -32,6 +32,7 @@ Partial Friend Class TaskForm
 				PutString("TaskName", txtTaskName.Text)
 				'request the details for the task.
 				If CallFunction("_cmd_Property", "Task", "") Then
+					ResetInfo()
 					'Refresh the form.
 					RefreshForm()
 					'Go to first tab
