@@ -16,7 +16,7 @@ Public Class TaskTests
         Assert.StartsWith("Login fails after timeout", form.txtInformation.Text)
         form = Start("T0002")
         Assert.Equal("T0001 Login fails after timeout", form.cmbDepTask.Text)
-        Assert.True(form.optTeam.Checked)
+        Assert.Equal("T0002", form.txtTaskName.Text)
     End Sub
 
     <Fact>
