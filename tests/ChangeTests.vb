@@ -14,7 +14,7 @@ Public Class ChangeTests
         Dim task = StoredTask("T0002")
         Assert.Equal("HIGH", task.@TaskSeverity)
         Assert.Equal({"Y", "ASMITH"}, {task.@IsUser, task.@ByUser})
-        Dim deps = Xml.Linq.XElement.Load(DataFile).Elements("Dependency").Select(Function(d) d.@TaskName & ">" & d.@TaskDepName)
+        Dim deps = XElement.Load(DataFile).Elements("Dependency").Select(Function(d) d.@TaskName & ">" & d.@TaskDepName)
         Assert.Equal({"T0002>T0003"}, deps)
         Assert.Equal("Export to portal as CSV", form.GetInfoNew("T0002", "PRB"))
         Assert.Equal("See the export guide", form.GetInfoNew("T0002", "DOC"))

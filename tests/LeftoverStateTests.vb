@@ -18,7 +18,7 @@ Public Class LeftoverStateTests
         form.txtReference.Text = "R2"
         Click(form.cmdApply)
         Assert.Empty(Messages)
-        Assert.Empty(Xml.Linq.XElement.Load(DataFile).Elements("Dependency"))
+        Assert.Empty(XElement.Load(DataFile).Elements("Dependency"))
         Assert.Equal("R2", StoredTask("T0002").@TaskReference)
     End Sub
 

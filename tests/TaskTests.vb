@@ -34,6 +34,9 @@ Public Class TaskTests
         Pick(form.cmbTaskType, "BUG")
         Assert.Equal("What goes wrong:" & vbCrLf & "How to repeat it:", form.txtInformation.Text)
         form.txtInformation.Text = "Export crashes" & vbCrLf & "on empty lists"
+        Click(form.cmdSiteForm)
+        TaskMnt.My.MyProject.Forms.SiteForm.txtCustom1.Text = "Ann"
+        TaskMnt.My.MyProject.Forms.SiteForm.Close()
         Click(form.cmdApply)
         Assert.Empty(Messages)
         Assert.Equal("T0004", form.txtTaskName.Text)
@@ -42,7 +45,7 @@ Public Class TaskTests
         Assert.Equal("SURE Tasks - T0004", form.Text)
         Dim task = StoredTask("T0004")
         Assert.Equal("PORTAL", task.@ProjectName)
-        Assert.Equal("Export crashes", task.@Text80_1)
+        Assert.Equal({"Export crashes", "Ann"}, {task.@Text80_1, task.@SiteContact})
     End Sub
 
     <Fact>

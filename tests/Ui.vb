@@ -13,10 +13,13 @@ Friend Module Ui
     Private WithEvents Clock As New Timer With {.Interval = 20}
 
     ' Starts the program's form on a new task, as /A does, or on the task of that name, as /U does.
-    Function Start(Optional ByVal name As String = Nothing) As TaskMnt.TaskForm
+    ' With prepare, the test first changes that copy of the data.
+    Function Start(Optional ByVal name As String = Nothing, Optional ByVal prepare As Action(Of XElement) = Nothing) As TaskMnt.TaskForm
         Finish()
         DataFile = IO.Path.GetTempFileName()
-        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "backend.xml"), DataFile, True)
+        Dim data = XElement.Load(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "backend.xml"))
+        If prepare IsNot Nothing Then prepare(data)
+        data.Save(DataFile)
         Environment.SetEnvironmentVariable("BACKEND_DATA", DataFile)
         Messages.Clear()
         Answers.Clear()
@@ -44,8 +47,8 @@ Friend Module Ui
     End Sub
 
     ' The stored task of that name, as the back end keeps it in the data file.
-    Function StoredTask(ByVal name As String) As Xml.Linq.XElement
-        Return Xml.Linq.XElement.Load(DataFile).Elements("Task").FirstOrDefault(Function(t) t.@TaskName = name)
+    Function StoredTask(ByVal name As String) As XElement
+        Return XElement.Load(DataFile).Elements("Task").FirstOrDefault(Function(t) t.@TaskName = name)
     End Function
 
     Function CallPrivate(ByVal target As Object, ByVal method As String, ByVal ParamArray args() As Object) As Object

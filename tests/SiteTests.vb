@@ -1,0 +1,41 @@
+Public Class SiteTests
+    <Fact>
+    Sub TheSiteDialogShowsEachTypeAndItsValuesAreSavedWithApply()
+        Dim form = Start("T0001")
+        Click(form.cmdSiteForm)
+        Dim site = TaskMnt.My.MyProject.Forms.SiteForm
+        Assert.Equal({"Contact person", "Mary"}, {site.lblCustom1.Text, site.txtCustom1.Text})
+        Assert.Equal("3", site.txtCustom2.Text)
+        Assert.Equal(New Date(2027, 1, 15).ToString("d"), site.txtCustom3.Text)
+        Assert.True(site.chkCustom4.Visible And site.chkCustom4.Checked)
+        Assert.False(site.txtCustom5.Visible Or site.chkCustom5.Visible Or site.cmbCustom5.Visible)
+        Assert.Equal({"NORTH", "SOUTH"}, site.cmbCustom6.Items.Cast(Of String))
+        Assert.Equal("NORTH", site.cmbCustom6.Text)
+        Assert.False(site.lblCustom7.Visible)
+        site.txtCustom2.Text = "12"
+        Click(site.cmdOK)
+        Assert.False(site.Visible)
+        Click(form.cmdApply)
+        Assert.Equal("12", StoredTask("T0001").@SiteCount)
+    End Sub
+
+    <Fact>
+    Sub OkRefusesEachFieldThatFailsItsCheck()
+        Dim form = Start("T0001")
+        Click(form.cmdSiteForm)
+        Dim site = TaskMnt.My.MyProject.Forms.SiteForm
+        site.txtCustom1.Text = ""
+        site.txtCustom2.Text = "x1"
+        site.txtCustom3.Text = "no date"
+        Click(site.cmdOK)
+        site.txtCustom1.Text = New String("a"c, 21)
+        Click(site.cmdOK)
+        site.txtCustom1.Text = "Ann"
+        Click(site.cmdOK)
+        site.txtCustom2.Text = "7"
+        Click(site.cmdOK)
+        Assert.Equal({"The field Contact person must be entered", "The size of the field Contact person is too long ( 20)",
+                      "Invalid numeric value for the field Number of sites", "Invalid date value for the field Go-live date"}, Messages)
+        Assert.True(site.Visible)
+    End Sub
+End Class
