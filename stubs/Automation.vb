@@ -117,7 +117,10 @@ Public Class Automation
                 SetValue("TaskName", name)
                 SetValue("ProjectName", GetValue("TaskProject"))
                 SetValue("TaskStatus", Statuses(0))
-                If GetValue("ItIsMine") = "Y" Then Assign(Nothing, "Y", User)
+                If GetValue("ItIsMine") = "Y" Then
+                    SetValue("IsUser", "Y")
+                    SetValue("ByUser", User)
+                End If
                 If GetValue("TaskGroup") <> "" Then data.Add(New XElement("Dependency", New XAttribute("TaskName", name), New XAttribute("TaskDepName", GetValue("TaskGroup"))))
                 task = New XElement("Task")
                 data.Add(task)
@@ -264,14 +267,9 @@ Public Class Automation
         Next
     End Sub
 
-    ' Assigns the task, or with none the task being made, to a user.
     Private Sub Assign(ByVal task As XElement, ByVal isUser As String, ByVal byUser As String)
-        SetValue("IsUser", isUser)
-        SetValue("ByUser", byUser)
-        If task IsNot Nothing Then
-            task.SetAttributeValue("IsUser", isUser)
-            task.SetAttributeValue("ByUser", byUser)
-        End If
+        task.SetAttributeValue("IsUser", isUser)
+        task.SetAttributeValue("ByUser", byUser)
     End Sub
 
     Private Sub Log(ByVal name As String, ByVal func As String, ByVal text As String)
