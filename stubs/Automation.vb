@@ -76,6 +76,9 @@ Public Class Automation
         Dim name As String = GetValue("TaskName")
         Dim task As XElement = FindTask(name)
         Dim status As String = Attr(task, "TaskStatus")
+        Dim nextStatus As Integer = Statuses.IndexOf(status) + 1
+        ' Approving may move a task on only to a status before the last one.
+        Dim canApprove As Boolean = nextStatus < Statuses.Count - 1
         If task Is Nothing AndAlso TaskMethods.Contains(method) Then Return name & ": Task not found"
         Select Case method
             Case "SccCopyRootMap", "TaskMaintOpen", "TaskMaintClose", "RefreshTaskLogic", "AttOpenFromManual", "AttCloseFromManual", "_task_SetVar"
@@ -100,7 +103,7 @@ Public Class Automation
                     SetValue(field, Attr(task, field))
                 Next
                 SetValue("MasterTask", If(IsMaster(task), "Y", ""))
-                SetValue("AllowApprove", If(Statuses.IndexOf(status) + 1 < Statuses.Count - 1, "Y", ""))
+                SetValue("AllowApprove", If(canApprove, "Y", ""))
             Case "AddTotal"
                 If GetValue("TaskProject") = "" OrElse GetValue("TaskType") = "" Then Return "A task needs a project and a type"
                 If name = "" Then
@@ -178,9 +181,9 @@ Public Class Automation
             Case "_tsk_Linked"
                 FillRows("TaskItemBrowse", Rows("TaskItemBrowse").Where(Function(e) Attr(e, "TaskName") = name))
             Case "_tsk_Approve"
-                If Statuses.IndexOf(status) + 1 >= Statuses.Count - 1 Then Return "Task " & name & " cannot be approved at status " & status
+                If Not canApprove Then Return "Task " & name & " cannot be approved at status " & status
                 Log(name, "Approve", "at status " & status)
-                task.SetAttributeValue("TaskStatus", Statuses(Statuses.IndexOf(status) + 1))
+                task.SetAttributeValue("TaskStatus", Statuses(nextStatus))
             Case "_tsk_Ready"
                 If status = Statuses(0) OrElse status = "SOLVED" Then Return "Task " & name & " cannot be made ready at status " & status
                 If GetInfoBlock(name, "SOL", "") = "" AndAlso command <> "5" Then
