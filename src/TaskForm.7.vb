@@ -52,6 +52,7 @@ Partial Friend Class TaskForm
 	
 	'Get the description into the info box
 	Private Sub optDescription_Click() Handles optDescription.Click
+		optDescription.Checked = True
 		lblErrDescr.Visible = False
 		GetInfoInBox(txtTaskName.Text, InfoType_Description)
 	End Sub

@@ -2,7 +2,11 @@ Public Class WorkflowTests
     <Fact>
     Sub ApproveMovesTheStatusOnAndAddsTheApproval()
         Dim form = Start("T0001")
+        Click(form.optDocumentation)
         Click(form.cmdApprove)
+        ' Back on the description, with its option checked.
+        Assert.True(form.optDescription.Checked)
+        Assert.StartsWith("Login fails after timeout", form.txtInformation.Text)
         Assert.Equal("TESTED", form.txtTaskStatus.Text)
         Assert.Equal("APPROVED", form.lblApproved2.Text)
         Assert.Equal(Today.ToString("d") & " John Doe", form.txtApproved2.Text)
