@@ -272,7 +272,7 @@ Public Class SiteForm
                 CheckFieldData = False
                 Exit Function
             End If
-        ElseIf vartype = "3" Then
+        ElseIf vartype = "3" AndAlso txtCustom(inx).Text <> "" Then
             If Not TaskForm.IsValidDate(txtCustom(inx).Text) Then
                 MsgBox("Invalid date value for the field " & vardescr, MsgBoxStyle.Critical, "Error")
                 CheckFieldData = False

@@ -37,5 +37,10 @@ Public Class SiteTests
         Assert.Equal({"The field Contact person must be entered", "The size of the field Contact person is too long ( 20)",
                       "Invalid numeric value for the field Number of sites", "Invalid date value for the field Go-live date"}, Messages)
         Assert.True(site.Visible)
+        ' A date that is not mandatory may stay empty.
+        site.txtCustom3.Text = ""
+        Click(site.cmdOK)
+        Assert.Equal(4, Messages.Count)
+        Assert.False(site.Visible)
     End Sub
 End Class
