@@ -249,7 +249,7 @@ Public Class Automation
     End Property
 
     Private Function Fields() As IEnumerable(Of String)
-        Return TaskFields.Concat(Rows("fmtTaskVariable").Select(Function(e) Attr(e, "TaskVarName")))
+        Return TaskFields.Concat(Rows("fmtTaskVariable").Select(Function(e) Attr(e, "TaskVarName")).Where(Function(n) n <> ""))
     End Function
 
     Private Function FindTask(ByVal name As String) As XElement
