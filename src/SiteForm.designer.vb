@@ -252,7 +252,7 @@ Partial Class SiteForm
         '
         'chkCustom1
         '
-        Me.chkCustom1.Location = New System.Drawing.Point(264, 40)
+        Me.chkCustom1.Location = New System.Drawing.Point(264, 16)
         Me.chkCustom1.Name = "chkCustom1"
         Me.chkCustom1.Size = New System.Drawing.Size(17, 17)
         Me.chkCustom1.TabIndex = 19

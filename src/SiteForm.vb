@@ -131,10 +131,11 @@ Public Class SiteForm
         Dim varname As String
         Dim vartype As String
 
-        ' Values are written back per table row. Type "5" and unknown types are not written.
+        ' Values are written back per slot, under the name and type its Tags hold. Type "5" and
+        ' unknown types are not written.
         For i = 0 To numberOfFields - 1
-            varname = TaskForm.GetTabString("fmtTaskVariable", i, "TaskVarName")
-            vartype = TaskForm.GetTabString("fmtTaskVariable", i, "TaskVarType")
+            varname = txtCustom(i).Tag
+            vartype = lblCustom(i).Tag
             Select Case vartype
                 Case "1"    ' alphanumeric
                     TaskForm.PutString(varname, txtCustom(i).Text)
@@ -164,8 +165,8 @@ Public Class SiteForm
         Dim vartype As String
 
         For i = 0 To numberOfFields - 1
-            varname = TaskForm.GetTabString("fmtTaskVariable", i, "TaskVarName")
-            vartype = TaskForm.GetTabString("fmtTaskVariable", i, "TaskVarType")
+            varname = txtCustom(i).Tag
+            vartype = lblCustom(i).Tag
             Select Case vartype
                 Case "1"    ' alphanumeric
                     txtCustom(i).Text = TaskForm.GetString(varname)
@@ -197,8 +198,8 @@ Public Class SiteForm
         Dim vartype As String
 
         For i = 0 To numberOfFields - 1
-            varname = TaskForm.GetTabString("fmtTaskVariable", i, "TaskVarName")
-            vartype = TaskForm.GetTabString("fmtTaskVariable", i, "TaskVarType")
+            varname = txtCustom(i).Tag
+            vartype = lblCustom(i).Tag
             Select Case vartype
                 Case "1"    ' alphanumeric
                     txtCustom(i).Text = ""
@@ -219,11 +220,11 @@ Public Class SiteForm
     End Sub
 
     ''' <summary>
-    ''' Here inx is a table row index. The checks run in this order: mandatory, size, then number or
-    ''' date format. The first failure shows a message and returns False. Boolean fields are never
-    ''' checked as mandatory.
+    ''' Here inx is a table row index and slot the number of its controls. The checks run in this
+    ''' order: mandatory, size, then number or date format. The first failure shows a message and
+    ''' returns False. Boolean fields are never checked as mandatory.
     ''' </summary>
-    Private Function CheckFieldData(ByVal inx As Integer) As Boolean
+    Private Function CheckFieldData(ByVal inx As Integer, ByVal slot As Integer) As Boolean
         Dim varname As String
         Dim varsize As String, varsizeint As Integer
         Dim vardescr As String
@@ -243,14 +244,14 @@ Public Class SiteForm
 
         If varme Then
             If vartype = "6" Then
-                If cmbCustom(inx).Text = "" Then
+                If cmbCustom(slot).Text = "" Then
                     MsgBox("The field " & vardescr & " must be entered", MsgBoxStyle.Critical, "Error")
                     CheckFieldData = False
                     Exit Function
                 End If
             Else
                 If vartype <> "4" Then
-                    If txtCustom(inx).Text = "" Then
+                    If txtCustom(slot).Text = "" Then
                         MsgBox("The field " & vardescr & " must be entered", MsgBoxStyle.Critical, "Error")
                         CheckFieldData = False
                         Exit Function
@@ -262,18 +263,18 @@ Public Class SiteForm
         ' The size check comes first, so an entry that is too long reports its size and not its
         ' number format. For example, size "5" with text "123456" gives 6 > 5. A type "2" entry
         ' that fits falls through to the numeric check.
-        If (vartype = "1" Or vartype = "2") AndAlso Len(txtCustom(inx).Text) > varsizeint Then
+        If (vartype = "1" Or vartype = "2") AndAlso Len(varsize) > 0 AndAlso Len(txtCustom(slot).Text) > varsizeint Then
             MsgBox("The size of the field " & vardescr & " is too long (" & Str(varsizeint) & ")", MsgBoxStyle.Critical, "Error")
             CheckFieldData = False
             Exit Function
         ElseIf vartype = "2" Then
-            If Not TaskForm.IsValidInt(txtCustom(inx).Text, False, 0) Then
+            If Not TaskForm.IsValidInt(txtCustom(slot).Text, False, 0) Then
                 MsgBox("Invalid numeric value for the field " & vardescr, MsgBoxStyle.Critical, "Error")
                 CheckFieldData = False
                 Exit Function
             End If
-        ElseIf vartype = "3" AndAlso txtCustom(inx).Text <> "" Then
-            If Not TaskForm.IsValidDate(txtCustom(inx).Text) Then
+        ElseIf vartype = "3" AndAlso txtCustom(slot).Text <> "" Then
+            If Not TaskForm.IsValidDate(txtCustom(slot).Text) Then
                 MsgBox("Invalid date value for the field " & vardescr, MsgBoxStyle.Critical, "Error")
                 CheckFieldData = False
                 Exit Function
@@ -285,13 +286,17 @@ Public Class SiteForm
 
     Private Function CheckFieldsData() As Boolean
         Dim index As Integer
+        Dim slot As Integer = 0
 
-        ' Every table row is checked, and the first failing row stops the loop, so only one
-        ' message is shown per OK press.
+        ' Every table row that took a slot is checked, and the first failing row stops the loop, so
+        ' only one message is shown per OK press.
         For index = 0 To TaskForm.GetTabSize("fmtTaskVariable") - 1
-            If Not CheckFieldData(index) Then
-                CheckFieldsData = False
-                Exit Function
+            If slot < numberOfFields And TaskForm.GetTabString("fmtTaskVariable", index, "TaskVarName") <> "" Then
+                If Not CheckFieldData(index, slot) Then
+                    CheckFieldsData = False
+                    Exit Function
+                End If
+                slot = slot + 1
             End If
         Next
         

@@ -43,4 +43,33 @@ Public Class SiteTests
         Assert.Equal(4, Messages.Count)
         Assert.False(site.Visible)
     End Sub
+    <Fact>
+    Sub RowsWithoutANameOrPastTheEighteenthTakeNoSlot()
+        Dim form = Start("T0001", Sub(data)
+                                      Dim urgent = data.Elements("fmtTaskVariable").Single(Function(r) r.@TaskVarName = "SiteUrgent")
+                                      urgent.Remove()
+                                      data.Element("fmtTaskVariable").AddBeforeSelf(<fmtTaskVariable TaskVarName="" TaskVarType="1"/>, urgent)
+                                      For i = 1 To 13
+                                          data.Add(<fmtTaskVariable TaskVarName=<%= "SiteNote" & i %> TaskVarDescr="Note" TaskVarType="1"/>)
+                                      Next
+                                  End Sub)
+        Click(form.cmdSiteForm)
+        Dim site = TaskMnt.My.MyProject.Forms.SiteForm
+        Assert.True(site.chkCustom1.Visible And site.chkCustom1.Checked)
+        Assert.Equal(site.txtCustom1.Top, site.chkCustom1.Top)
+        Assert.Equal({"Contact person", "Mary"}, {site.lblCustom2.Text, site.txtCustom2.Text})
+        Assert.Equal("NORTH", site.cmbCustom6.Text)
+        site.txtCustom2.Text = ""
+        Click(site.cmdOK)
+        Assert.Equal({"The field Contact person must be entered"}, Messages)
+        ' A field with no size takes text of any length.
+        site.txtCustom2.Text = "Ann"
+        site.txtCustom7.Text = "Call first"
+        site.chkCustom1.Checked = False
+        Click(site.cmdOK)
+        Assert.False(site.Visible)
+        Click(form.cmdApply)
+        Dim task = StoredTask("T0001")
+        Assert.Equal({"Ann", "3", "", "Call first"}, {task.@SiteContact, task.@SiteCount, task.@SiteUrgent, task.@SiteNote1})
+    End Sub
 End Class
