@@ -308,9 +308,9 @@ Partial Friend Class TaskForm
 			
 		End If
 		
-		' Clears bChanged whenever the back end was called, whatever its reply. Only the
+		' Clears bChanged only when the back end took the change. A refused call and the
 		' validation exits above leave it set.
-		SetChanged(False)
+		If SaveChangedData Then SetChanged(False)
 	End Function
 	
 	Private Sub EnterInInfo()

@@ -82,5 +82,7 @@ Public Class TaskTests
         Click(form.cmdApply)
         Assert.Equal({"Task T0001 already exists"}, Messages)
         Assert.Equal("Create", form.cmdApply.Text)
+        ' The refused task is still unsaved.
+        Assert.True(form.cmdApply.Enabled)
     End Sub
 End Class
