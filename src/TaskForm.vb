@@ -218,7 +218,7 @@ BAD_VALUE:
         pattern = UCase(pattern)
         Do While p2 <= p4
             If Mid(pattern, p2, 1) = "?" Then
-                If p3 < p5 Then
+                If p3 <= p5 Then
                     p3 = p3 + 1
                 Else
                     Return False
@@ -227,32 +227,31 @@ BAD_VALUE:
             ElseIf Mid(pattern, p2, 1) = "*" Then
                 ' Skips the whole run of wildcards so the literal text after it can be searched
                 ' for.
-                Do While p2 < p4 And (Mid(pattern, p2, 1) = "*" Or Mid(pattern, p2, 1) = "?")
+                Do While p2 <= p4 And (Mid(pattern, p2, 1) = "*" Or Mid(pattern, p2, 1) = "?")
                     p2 = p2 + 1
                 Loop
-                ' When the run ends on the last pattern position, the rest of s is accepted
-                ' unchecked.
-                If p2 = p4 Then
+                ' When the run ends the pattern, the rest of s is accepted unchecked.
+                If p2 > p4 Then
                     Return True
                 End If
                 p1 = p2 + 1
-                Do While p1 < p4 And Mid(pattern, p2, 1) <> "*" And Mid(pattern, p2, 1) <> "?"
+                Do While p1 < p4 And Mid(pattern, p1, 1) <> "*" And Mid(pattern, p1, 1) <> "?"
                     p1 = p1 + 1
                 Loop
                 ' subm is the literal segment after the run, searched for in s from p3 onward.
                 subm = Mid(pattern, p2, p1 - p2)
                 p6 = p3
-                Do While p6 < p5 And UCase(Mid(s, p6, Len(subm))) <> subm
+                Do While p6 <= p5 And UCase(Mid(s, p6, Len(subm))) <> subm
                     p6 = p6 + 1
                 Loop
-                ' Reaching the end of s means the segment was not found.
-                If p6 = p5 Then
+                ' Passing the end of s means the segment was not found.
+                If p6 > p5 Then
                     Return False
                 End If
                 ' Matching resumes just after the found segment.
                 p3 = p6 + Len(subm)
                 p2 = p1
-            ElseIf p3 < p5 Then
+            ElseIf p3 <= p5 Then
                 Dim s1, pat As String
                 s1 = Mid(s, p3, 1)
                 pat = Mid(pattern, p2, 1)
@@ -267,7 +266,7 @@ BAD_VALUE:
             End If
         Loop
         ' Characters left over in s mean the pattern did not cover all of it.
-        If p3 < p5 Then Return False
+        If p3 <= p5 Then Return False
         Return True
     End Function
     '-----------------------------------------------------------------------------
