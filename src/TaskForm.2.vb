@@ -93,7 +93,7 @@ Partial Friend Class TaskForm
 		offset = 0
 		Length = Len(infoText)
 		infoSize = 5904
-		maxK = CInt(Length / infoSize)
+		maxK = Length \ infoSize
 		L = False
 		objRfW.SetValue("EntityName", itemName)
 		objRfW.SetValue("EntityType", "TASK")
