@@ -327,7 +327,8 @@ Partial Friend Class TaskForm
         	SetComboIndex(box, prefill)
         End If
         box.Enabled = bEnabled
-        SetComboIndex(box, nullItem)
+        ' Without a prefill the text the box had is selected again.
+        If prefill = "" Then SetComboIndex(box, nullItem)
     End Sub
 
     ' ___________________________________________________________________________
