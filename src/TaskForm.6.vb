@@ -131,7 +131,7 @@ Partial Friend Class TaskForm
 								Call PutString("RisUserName", RisUserId)
 								' If the user lookup fails, the raw LogUserId is printed instead
 								' of the user text.
-								If CallFunction("cfgOpenUser", "RisUser", "") Then 
+								If CallFunction("cfgOpenUser", "RisUser", "") = YesNoCancel.Yes Then 
 									RisUserId = GetString("UserText")
 								End If
 								RisLogTime = FormatDate(GetTabString("LogInfo", j, "LogTime"))
@@ -178,10 +178,9 @@ Partial Friend Class TaskForm
 				End While
 				MyPrinter.Print(TAB(18), CurrLine)
 			Else
-				' The text after the last break is printed as one line, without the 72-column
-				' wrap.
-				MyPrinter.Print(TAB(18), TxtInfo)
-				TxtInfo = ""
+				' The text after the last break gets a break of its own, so it wraps like the
+				' lines before it.
+				TxtInfo = TxtInfo & CRLF
 			End If
 		End While
 
