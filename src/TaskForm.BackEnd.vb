@@ -1,6 +1,4 @@
 Imports VB = Microsoft.VisualBasic
-Imports Microsoft.VisualBasic.Compatibility
-Imports System.Math
 Partial Friend Class TaskForm
 	Inherits System.Windows.Forms.Form
 	
@@ -32,48 +30,48 @@ Partial Friend Class TaskForm
 	End Sub
 	
 	Public Function GetInfoNew(ByVal itemName As String, ByVal infoType As String) As String
-		Dim infoSize As Integer
+		Dim blockSize As Integer
 		Dim result As String
 		Dim offset As Integer
-		Dim InfoLength As Integer
+		Dim totalSize As Integer
 		Dim infoBlock As Integer
-		Dim var1 As String
+		Dim rowText As String
 		Dim i As Integer
 		Dim j As Integer
-		Dim L As Boolean
+		Dim bMore As Boolean
 		offset = 0
 		' 5904 is 82 rows of 72 characters, the same block that PutInfoNew sends.
-		infoSize = 5904
-		InfoLength = -1
+		blockSize = 5904
+		totalSize = -1
 		result = ""
 		objRfW.SetValue("EntityName", itemName)
 		objRfW.SetValue("EntityType", "TASK")
 		objRfW.SetValue("InfoType", infoType)
 		objRfW.SetValue("InfoOffset", offset.ToString)
-		objRfW.SetValue("InfoLength", infoSize.ToString)
-		L = True
-		' InfoLength starts at -1, so a first call that fails returns an empty string.
-		Do While L And objRfW.MethodForObject("GetInfo", "Task", "") > 0
-			InfoLength = Val(objRfW.GetValue("InfoSize"))
+		objRfW.SetValue("InfoLength", blockSize.ToString)
+		bMore = True
+		' totalSize starts at -1, so a first call that fails returns an empty string.
+		Do While bMore And objRfW.MethodForObject("GetInfo", "Task", "") > 0
+			totalSize = Val(objRfW.GetValue("InfoSize"))
 			infoBlock = Val(objRfW.GetValue("InfoBlock"))
 			' For example, an InfoBlock of 150 gives 2 full rows and a partial row of 6
 			' characters.
 			j = infoBlock \ 72
 			For i = 0 To j - 1
-				var1 = objRfW.GetTabValue("InfoDataB", "InfoText", i, False)
+				rowText = objRfW.GetTabValue("InfoDataB", "InfoText", i, False)
 				' Full rows are padded back to 72 with spaces so that the text offsets stay
 				' aligned.
-				result = result & var1 & Space(72 - Len(var1))
+				result = result & rowText & Space(72 - Len(rowText))
 			Next i
 			If 72 * j < infoBlock Then
-				var1 = VB.Left(objRfW.GetTabValue("InfoDataB", "InfoText", j, False), infoBlock Mod 72)
-				result = result & var1
+				rowText = VB.Left(objRfW.GetTabValue("InfoDataB", "InfoText", j, False), infoBlock Mod 72)
+				result = result & rowText
 			End If
 			offset = offset + infoBlock
 			objRfW.SetValue("InfoOffset", offset.ToString)
 			' Stop once the service's total InfoSize is reached, or when GetInfo returns 0 or
 			' less.
-			L = offset < InfoLength
+			bMore = offset < totalSize
 		Loop 
 		GetInfoNew = result
 	End Function
@@ -82,19 +80,19 @@ Partial Friend Class TaskForm
 		GetInfo = objRfW.GetInfoBlock(itemName, infoType, "[INFDB]")
 	End Function
 	Public Sub PutInfoNew(ByVal itemName As String, ByVal infoType As String, ByVal infoText As String)
-		Dim infoSize As Integer
+		Dim blockSize As Integer
 		Dim offset As Integer
 		Dim k As Integer
 		Dim maxK As Integer
-		Dim var1 As String
+		Dim rowText As String
 		Dim Length As Integer
 		Dim i As Integer
-		Dim L As Boolean
+		Dim bFailed As Boolean
 		offset = 0
 		Length = Len(infoText)
-		infoSize = 5904
-		maxK = Length \ infoSize
-		L = False
+		blockSize = 5904
+		maxK = Length \ blockSize
+		bFailed = False
 		objRfW.SetValue("EntityName", itemName)
 		objRfW.SetValue("EntityType", "TASK")
 		objRfW.SetValue("InfoType", infoType)
@@ -105,25 +103,25 @@ Partial Friend Class TaskForm
 			k = 0
 			' Full 5904-character blocks are sent first, and the loop stops at the first PutInfo
 			' that returns 0.
-			Do While (k < maxK) And (L = False)
-				objRfW.SetValue("InfoLength", infoSize.ToString)
+			Do While (k < maxK) And Not bFailed
+				objRfW.SetValue("InfoLength", blockSize.ToString)
 				objRfW.SetValue("InfoOffset", offset.ToString)
 				i = 0
 				Do 
 					' Mid past the end of the text returns an empty string, so unused rows are
 					' sent blank.
-					var1 = Mid(infoText, (1 + offset) + i * 72, 72)
-					objRfW.SetTabValue("InfoDataB", "InfoText", var1, i)
+					rowText = Mid(infoText, (1 + offset) + i * 72, 72)
+					objRfW.SetTabValue("InfoDataB", "InfoText", rowText, i)
 					i = i + 1
 				Loop Until i > 81
-				If objRfW.MethodForObject("PutInfo", "Task", "") = 0 Then L = True
+				If objRfW.MethodForObject("PutInfo", "Task", "") = 0 Then bFailed = True
 				k = k + 1
-				offset = offset + infoSize
+				offset = offset + blockSize
 			Loop 
 		End If
 		' The remainder, Length minus offset, goes in a final block only if no earlier PutInfo
 		' failed.
-		If L = False Then
+		If Not bFailed Then
 			objRfW.InitTab("InfoDataB", 1, 82, False)
 			objRfW.SetTabName("InfoDataB", "InfoText", 0)
 			objRfW.SetValue("InfoLength", (Length - offset).ToString)
@@ -131,11 +129,11 @@ Partial Friend Class TaskForm
 			
 			i = 0
 			Do 
-				var1 = Mid(infoText, (1 + offset) + i * 72, 72)
-				objRfW.SetTabValue("InfoDataB", "InfoText", var1, i)
+				rowText = Mid(infoText, (1 + offset) + i * 72, 72)
+				objRfW.SetTabValue("InfoDataB", "InfoText", rowText, i)
 				i = i + 1
 			Loop Until i > 81
-			If objRfW.MethodForObject("PutInfo", "Task", "") = 0 Then L = True
+			objRfW.MethodForObject("PutInfo", "Task", "")
 		End If
 	End Sub
 	
@@ -148,17 +146,17 @@ Partial Friend Class TaskForm
 		Dim result As String
 		Dim size As Short
 		Dim MoreThanOneLine As Boolean
-		Dim dummy As String
+		Dim errorLine As String
 		
 		result = GetString("ErrorText")
 		If GetInt("Method-command") = 9 Or GetInt("Method-command") = 7 Then
 			result = ""
 			size = GetTabSize("_ris_error-more")
 			For i = 0 To size - 1
-				dummy = GetTabString("_ris_error-more", i, "ErrorText")
+				errorLine = GetTabString("_ris_error-more", i, "ErrorText")
 				' If any error line already has its own line break, lines are joined as they are;
 				' otherwise each gets a CrLf.
-				If InStr(dummy, vbCr) > 0 Or InStr(dummy, vbLf) > 0 Then
+				If InStr(errorLine, vbCr) > 0 Or InStr(errorLine, vbLf) > 0 Then
 					MoreThanOneLine = True
 				End If
 			Next i
