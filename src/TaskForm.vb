@@ -63,23 +63,23 @@ Partial Friend Class TaskForm
         End If
     End Function
     '-----------------------------------------------------------------------------
-    Function Min(ByVal ParamArray margs() As Object) As Object
+    Function Min(ByVal ParamArray values() As Object) As Object
         Dim result As Object
         Dim current As Object
-        ' margs must hold at least one value, or indexing it fails. The comparison is late-bound
+        ' values must hold at least one value, or indexing it fails. The comparison is late-bound
         ' and follows Object comparison rules.
-        result = margs(LBound(margs))
-        For Each current In margs
+        result = values(LBound(values))
+        For Each current In values
             If current < result Then result = current
         Next
         Min = result
     End Function
     '-----------------------------------------------------------------------------
-    Function Max(ByVal ParamArray margs() As Object) As Object
+    Function Max(ByVal ParamArray values() As Object) As Object
         Dim result As Object
         Dim current As Object
-        result = margs(LBound(margs))
-        For Each current In margs
+        result = values(LBound(values))
+        For Each current In values
             If current > result Then result = current
         Next
         Max = result
@@ -146,7 +146,6 @@ BAD_VALUE:
     '----------------------------------------------------------------------------
     Function NumericString(ByVal s As String) As String
         Dim n As Integer
-        Dim temp As String
 
         If s = "" Then
             NumericString = ""
@@ -157,8 +156,7 @@ BAD_VALUE:
         ' Val reads only the leading number, so "12abc" gives "12" and text without a number gives
         ' "0". Assigning to an Integer rounds any fraction.
         n = Val(s)
-        temp = Str(n)
-        NumericString = Trim(temp)
+        NumericString = Trim(Str(n))
         On Error GoTo 0
     End Function
     '-----------------------------------------------------------------------------
@@ -206,58 +204,54 @@ BAD_VALUE:
     '-----------------------------------------------------------------------------
     Private Function CheckPattern(ByVal s As String, ByVal pattern As String) As Boolean
         ' Case-insensitive wildcard match: "?" takes one character and "*" a run. The pattern is
-        ' uppercased once and each character of s is uppercased as it is compared. p2 walks the
-        ' pattern, p3 walks s, and p4 and p5 are their lengths.
-        Dim p1, p2, p3, p4, p5, p6 As Integer
-        Dim subm As String
+        ' uppercased once and each character of s is uppercased as it is compared.
+        Dim segEnd, patPos, sPos, patLen, sLen, found As Integer
+        Dim segment As String
 
-        p5 = Len(s)
-        p4 = Len(pattern)
-        p3 = 1
-        p2 = 1
+        sLen = Len(s)
+        patLen = Len(pattern)
+        sPos = 1
+        patPos = 1
         pattern = UCase(pattern)
-        Do While p2 <= p4
-            If Mid(pattern, p2, 1) = "?" Then
-                If p3 <= p5 Then
-                    p3 = p3 + 1
+        Do While patPos <= patLen
+            If Mid(pattern, patPos, 1) = "?" Then
+                If sPos <= sLen Then
+                    sPos = sPos + 1
                 Else
                     Return False
                 End If
-                p2 = p2 + 1
-            ElseIf Mid(pattern, p2, 1) = "*" Then
+                patPos = patPos + 1
+            ElseIf Mid(pattern, patPos, 1) = "*" Then
                 ' Skips the whole run of wildcards so the literal text after it can be searched
                 ' for.
-                Do While p2 <= p4 And (Mid(pattern, p2, 1) = "*" Or Mid(pattern, p2, 1) = "?")
-                    p2 = p2 + 1
+                Do While patPos <= patLen And (Mid(pattern, patPos, 1) = "*" Or Mid(pattern, patPos, 1) = "?")
+                    patPos = patPos + 1
                 Loop
                 ' When the run ends the pattern, the rest of s is accepted unchecked.
-                If p2 > p4 Then
+                If patPos > patLen Then
                     Return True
                 End If
-                p1 = p2 + 1
-                Do While p1 < p4 And Mid(pattern, p1, 1) <> "*" And Mid(pattern, p1, 1) <> "?"
-                    p1 = p1 + 1
+                segEnd = patPos + 1
+                Do While segEnd < patLen And Mid(pattern, segEnd, 1) <> "*" And Mid(pattern, segEnd, 1) <> "?"
+                    segEnd = segEnd + 1
                 Loop
-                ' subm is the literal segment after the run, searched for in s from p3 onward.
-                subm = Mid(pattern, p2, p1 - p2)
-                p6 = p3
-                Do While p6 <= p5 And UCase(Mid(s, p6, Len(subm))) <> subm
-                    p6 = p6 + 1
+                ' segment is the literal text after the run, searched for in s from sPos onward.
+                segment = Mid(pattern, patPos, segEnd - patPos)
+                found = sPos
+                Do While found <= sLen And UCase(Mid(s, found, Len(segment))) <> segment
+                    found = found + 1
                 Loop
                 ' Passing the end of s means the segment was not found.
-                If p6 > p5 Then
+                If found > sLen Then
                     Return False
                 End If
                 ' Matching resumes just after the found segment.
-                p3 = p6 + Len(subm)
-                p2 = p1
-            ElseIf p3 <= p5 Then
-                Dim s1, pat As String
-                s1 = Mid(s, p3, 1)
-                pat = Mid(pattern, p2, 1)
-                If UCase(Mid(s, p3, 1)) = Mid(pattern, p2, 1) Then
-                    p2 = p2 + 1
-                    p3 = p3 + 1
+                sPos = found + Len(segment)
+                patPos = segEnd
+            ElseIf sPos <= sLen Then
+                If UCase(Mid(s, sPos, 1)) = Mid(pattern, patPos, 1) Then
+                    patPos = patPos + 1
+                    sPos = sPos + 1
                 Else
                     Return False
                 End If
@@ -266,7 +260,7 @@ BAD_VALUE:
             End If
         Loop
         ' Characters left over in s mean the pattern did not cover all of it.
-        If p3 <= p5 Then Return False
+        If sPos <= sLen Then Return False
         Return True
     End Function
     '-----------------------------------------------------------------------------
@@ -337,24 +331,22 @@ JERROR:
     '-----------------------------------------------------------------------------
     Public Function GetDate(ByVal itemName As String) As String
         Dim result As String
-        Dim temp As String
 
         result = objRfW.GetValue(itemName)
-        temp = result
-        If temp = "0" Or temp = "" Then
+        If result = "0" Or result = "" Then
             GetDate = ""
         Else
-            GetDate = FormatDate(temp)
+            GetDate = FormatDate(result)
         End If
     End Function
     '-----------------------------------------------------------------------------
     Public Sub PutDate(ByVal itemName As String, ByVal valu As String)
-        Dim daat As Date
+        Dim theDate As Date
 
-        If Date.TryParse(valu, daat) Then
+        If Date.TryParse(valu, theDate) Then
             ' The date is stored as yyyyMMdd, the form FormatDate reads back. Text that does not
             ' parse clears the item.
-            objRfW.SetValue(itemName, daat.ToString("yyyyMMdd"))
+            objRfW.SetValue(itemName, theDate.ToString("yyyyMMdd"))
         Else
             objRfW.SetValue(itemName, "")
         End If
