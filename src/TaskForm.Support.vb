@@ -271,12 +271,12 @@ Partial Friend Class TaskForm
     '
     Public Sub FillComboList(ByRef box As System.Windows.Forms.ComboBox, ByVal itemName As String, ByVal bEnabled As Boolean, ByVal addEmpty As Boolean)
         Dim s As String
-        Dim nullItem As String
+        Dim oldText As String
         Dim nbItems As Integer
         Dim nItem As Integer
 
         ' Text is read before Items.Clear so it can be selected again in the refilled list.
-        nullItem = box.Text
+        oldText = box.Text
         Me.PutString("SccItemName", itemName)
         box.Items.Clear()
         ' On failure the list stays empty, but the box is still enabled per bEnabled and the old
@@ -294,7 +294,7 @@ Partial Friend Class TaskForm
             Next nItem
         End If
         box.Enabled = bEnabled
-        SetComboIndex(box, nullItem)
+        SetComboIndex(box, oldText)
     End Sub
     Public Sub FillComboListSingleValue(ByRef box As System.Windows.Forms.ComboBox, ByVal valu As String, ByVal bEnabled As Boolean)
         box.Items.Clear()
@@ -309,10 +309,10 @@ Partial Friend Class TaskForm
     ' ___________________________________________________________________________
     '
     Public Sub FillComboListFromArray(ByRef box As System.Windows.Forms.ComboBox, ByRef items() As String, ByVal prefill As String, ByVal bEnabled As Boolean)
-        Dim nullItem As String
+        Dim oldText As String
         Dim idx As Integer
 
-        nullItem = box.Text
+        oldText = box.Text
 
         box.Items.Clear()
         box.Items.Add("")
@@ -328,7 +328,7 @@ Partial Friend Class TaskForm
         End If
         box.Enabled = bEnabled
         ' Without a prefill the text the box had is selected again.
-        If prefill = "" Then SetComboIndex(box, nullItem)
+        If prefill = "" Then SetComboIndex(box, oldText)
     End Sub
 
     ' ___________________________________________________________________________
@@ -338,11 +338,11 @@ Partial Friend Class TaskForm
     '
     Public Sub FillComboListFromMacro(ByRef box As System.Windows.Forms.ComboBox, ByVal queryText As String, ByVal bEnabled As Boolean)
         Dim s As String
-        Dim nullItem As String
+        Dim oldText As String
         Dim nbItems As Integer
         Dim nItem As Integer
 
-        nullItem = box.Text
+        oldText = box.Text
         box.Items.Clear()
         ' The empty first item is added only when the query succeeds.
         If ExecuteMacro(queryText) Then
@@ -356,7 +356,7 @@ Partial Friend Class TaskForm
             Next nItem
         End If
         box.Enabled = bEnabled
-        SetComboIndex(box, nullItem)
+        SetComboIndex(box, oldText)
     End Sub
 
     ' ___________________________________________________________________________
@@ -367,21 +367,21 @@ Partial Friend Class TaskForm
     '
 	Public Sub SetComboIndex(ByRef box As System.Windows.Forms.ComboBox, ByVal valu As String)
 		Dim idx As Integer
-		Dim nullIdx As Integer
+		Dim foundIdx As Integer
 
-		nullIdx = -1
+		foundIdx = -1
 		For idx = 0 To box.Items.Count - 1
 			' Exact, case-sensitive match, and the first match wins.
 			If VB6.GetItemString(box, idx) = valu Then
-				nullIdx = idx
+				foundIdx = idx
 				Exit For
 			End If
 		Next idx
 		' No match sets SelectedIndex to -1, which clears the selection.
-		box.SelectedIndex = nullIdx
+		box.SelectedIndex = foundIdx
 		' Only a DropDown box can show free text. A DropDownList box stays blank when nothing
 		' matches.
-		If (nullIdx = -1) And (box.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown) Then
+		If (foundIdx = -1) And (box.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown) Then
 			box.Text = valu
 		End If
 	End Sub
@@ -392,7 +392,7 @@ Partial Friend Class TaskForm
 	' ___________________________________________________________________________
 	Public Function HandleComboSyncKeyin(ByRef box As System.Windows.Forms.ComboBox, ByRef strSync As String, ByVal keyIn As Short) As Boolean
 		Dim idx As Integer
-		Dim nullIdx As Integer
+		Dim foundIdx As Integer
 
 		HandleComboSyncKeyin = False
 		' Key 8 is Backspace. It removes the last character, and an empty strSync stays empty.
@@ -411,19 +411,19 @@ Partial Friend Class TaskForm
 		End If
 
 		If HandleComboSyncKeyin Then
-			nullIdx = -1
+			foundIdx = -1
 			For idx = 0 To box.Items.Count - 1
 				' Case-insensitive prefix match, and the first match wins. An empty strSync
 				' matches the first item because Left(x, 0) is "".
 				If UCase(VB.Left(VB6.GetItemString(box, idx), VB.Len(strSync))) = UCase(strSync) Then
-					nullIdx = idx
+					foundIdx = idx
 					Exit For
 				End If
 			Next idx
-			If nullIdx = -1 Then
+			If foundIdx = -1 Then
 				box.Text = strSync
 			Else
-				box.SelectedIndex = nullIdx
+				box.SelectedIndex = foundIdx
 			End If
 			' Puts the caret right after the typed prefix, so the next key extends it.
 			box.SelectionStart = VB.Len(strSync)
