@@ -39,14 +39,14 @@ Partial Friend Class TaskForm
 		End If
 		
 		
-		Dim bOK As Boolean
+		Dim bError As Boolean
 		
-		bOK = CheckTask()
-		Dim Reply2 As YesNoCancel
+		bError = CheckTask()
+		Dim reply As YesNoCancel
 		Dim colPos As Integer
 		Dim sText As String
         If bNewTask Then 
-			If bOK = True Then
+			If bError Then
 				Exit Function
 			End If
 			' Every path from here reaches EndWait below. An Exit Function added in between would
@@ -137,15 +137,15 @@ Partial Friend Class TaskForm
 			CallFunction("AttOpenFromManual", "SureBrowser", "")
 			
 
-            Reply2 = CallFunction("AddTotal", "Task", "")
+            reply = CallFunction("AddTotal", "Task", "")
             
 			' A reply other than Yes or No shows no message and returns False.
-			If Reply2 = YesNoCancel.Yes Then
+			If reply = YesNoCancel.Yes Then
 				
                 txtTaskName.Text = GetString("TaskName")
 				
                 CallFunction("_task_SetVar", "SureBrowser", "")
-                If me.nTaskVarFields > 0 Then
+                If nTaskVarFields > 0 Then
                     SiteForm.SaveChangedData()
                 End If
 				PutInfoNew(txtTaskName.Text, Me.InfoType_Description, txtInformation.Text)
@@ -165,13 +165,13 @@ Partial Friend Class TaskForm
                 ' entry.
                 If cmbToDo.Text = "" Then
                     cmbToDo.Items.Clear()
-                    cmbToDo.Items.Add((txtTaskName.Text & " " & GetString("Text80_1")))
+                    cmbToDo.Items.Add(txtTaskName.Text & " " & GetString("Text80_1"))
                     cmbToDo.SelectedIndex = 0
 					cmbWhatList.SelectedIndex = 0
 				End If
 				SaveChangedData = True
 				cmdApply.Text = "Apply"
-            ElseIf Reply2 = TaskMnt.TaskForm.YesNoCancel.No Then 
+            ElseIf reply = YesNoCancel.No Then 
 				MsgBox(GetErrorText(), MsgBoxStyle.Critical, "SURE Error")
 				SaveChangedData = False
 			End If
@@ -243,22 +243,22 @@ Partial Friend Class TaskForm
 					' runs.
 					PutString("TaskName", Me.GetTaskName(masterTask))
 					PutString("TaskDepName", txtTaskName.Text)
-					Reply2 = CallFunction("_ris_Delete", "Task_Dependent", "")
-                    If Reply2 = TaskMnt.TaskForm.YesNoCancel.No Then
+					reply = CallFunction("_ris_Delete", "Task_Dependent", "")
+                    If reply = YesNoCancel.No Then
 						MsgBox(GetErrorText(), MsgBoxStyle.Critical, "SURE Error")
 					End If
 					PutString("TaskName", txtTaskName.Text)
 				End If
 			End If
 			
-            Reply2 = CallFunction("_task_Modify", "Task", "")
+            reply = CallFunction("_task_Modify", "Task", "")
 			
-			If Reply2 = YesNoCancel.Yes Then
+			If reply = YesNoCancel.Yes Then
                 If GetTaskName(masterTask) <> Me.GetTaskName(cmbDepTask.Text) Then
 					If cmbDepTask.Visible And (LTrim(cmbDepTask.Text) <> "") Then
 						PutString("TaskName", txtTaskName.Text)
 						PutString("TaskDepName", Me.GetTaskName(cmbDepTask.Text))
-                        If CallFunction("_tsk_AddDep", "Task_Dependent", "") = TaskMnt.TaskForm.YesNoCancel.No Then
+                        If CallFunction("_tsk_AddDep", "Task_Dependent", "") = YesNoCancel.No Then
                             MsgBox(GetErrorText(), MsgBoxStyle.Critical, "SURE Error")
                         End If
 					End If
@@ -300,7 +300,7 @@ Partial Friend Class TaskForm
 				SaveChangedData = True
 				
 				CallFunction("RefreshTaskLogic", "SureBrowser", "")
-			ElseIf Reply2 = TaskMnt.TaskForm.YesNoCancel.No Then 
+			ElseIf reply = YesNoCancel.No Then 
 				MsgBox(GetErrorText(), MsgBoxStyle.Critical, "SURE Error")
 				SaveChangedData = False
 			End If
@@ -406,12 +406,12 @@ NotFound:
         Else
             Me.thisTask = sTask
             PutString("TaskName", sTask)
-            If CallFunction("_cmd_Property", "Task", "") = TaskForm.YesNoCancel.Yes Then
+            If CallFunction("_cmd_Property", "Task", "") = YesNoCancel.Yes Then
                 RefreshForm()
             Else
                 ' The form stays open with this text in place of a name.
                 txtTaskName.Text = "Task not found"
-                MsgBox((sTask & ": Task not found"), MsgBoxStyle.Critical, "Error")
+                MsgBox(sTask & ": Task not found", MsgBoxStyle.Critical, "Error")
             End If
         End If
 
@@ -441,18 +441,18 @@ NotFound:
     End Sub
 	
 	Private Sub cmdApprove_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdApprove.Click
-		Dim Reply2 As YesNoCancel
+		Dim reply As YesNoCancel
 		StartWait()
-        Reply2 = CallFunction("_tsk_Approve", "Task", "")
-        If Reply2 = YesNoCancel.Yes Then
-            If CallFunction("_cmd_Property", "Task", "") = TaskForm.YesNoCancel.Yes Then
+        reply = CallFunction("_tsk_Approve", "Task", "")
+        If reply = YesNoCancel.Yes Then
+            If CallFunction("_cmd_Property", "Task", "") = YesNoCancel.Yes Then
                 RefreshForm()
                 optDescription_Click()
                 SetChanged(False)
             Else
-                MsgBox((txtTaskName.Text & ": Task not found"), MsgBoxStyle.Critical, "Error")
+                MsgBox(txtTaskName.Text & ": Task not found", MsgBoxStyle.Critical, "Error")
             End If
-        ElseIf Reply2 = TaskMnt.TaskForm.YesNoCancel.No Then
+        ElseIf reply = YesNoCancel.No Then
             MsgBox(GetErrorText(), MsgBoxStyle.Critical, "SURE Error")
         End If
         EndWait()

@@ -223,7 +223,7 @@ Partial Friend Class TaskForm
 		If Not IsValidInt(txtActualHrs.Text, False, 0) Then
 			VB.MsgBox(lblActualHrs.Text & ": Invalid value", MsgBoxStyle.Critical, "Error")
 			' Focus is sent back so the field cannot be left holding a value IsValidInt rejects.
-			txtActualHrs.focus()
+			txtActualHrs.Focus()
 		End If
 	End Sub
 	
@@ -253,7 +253,7 @@ Partial Friend Class TaskForm
 			txtDelivery.Text = ComposeDate.ToString("d")
 		Else
 			VB.MsgBox(lblDelivery.Text & ": Invalid date", MsgBoxStyle.Critical, "Error")
-			txtDelivery.focus()
+			txtDelivery.Focus()
 		End If
 	End Sub
 	
@@ -279,7 +279,7 @@ Partial Friend Class TaskForm
             txtEntered.Text = ComposeDate.ToString("d")
         Else
             VB.MsgBox(lblEntered.Text & ": Invalid date", MsgBoxStyle.Critical, "Error")
-            txtEntered.focus()
+            txtEntered.Focus()
         End If
     End Sub
 	

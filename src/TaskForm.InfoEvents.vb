@@ -93,7 +93,7 @@ Partial Friend Class TaskForm
 			'Reset the first focus flag
 			bReminderFirstFocus = False
 			'Restore the changed flag
-			SetChanged((bTmpChanged))
+			SetChanged(bTmpChanged)
 			'Set the focus back to the info box
 			txtInformation.Focus()
 		End If
