@@ -106,8 +106,6 @@ Partial Friend Class TaskForm
 		Dim RisUserId As String
 		Dim RisLogTime As String
 		Dim RisLogText As String
-		Dim ApprByUser As String
-		Dim RisUserName As String
 		Dim i As Integer
 		Dim TabSize As Integer
 		
@@ -484,11 +482,9 @@ Partial Friend Class TaskForm
 			' results are ignored.
 			Call PutString("ItIsMine", "Y")
 			
-			Dim tmp As Boolean
-			
-			tmp = CallFunction("AttOpenFromManual", "SureBrowser", "")
-			tmp = CallFunction("PostTaskLogic", "SureBrowser", "")
-			tmp = CallFunction("AttCloseFromManual", "SureBrowser", "")
+			CallFunction("AttOpenFromManual", "SureBrowser", "")
+			CallFunction("PostTaskLogic", "SureBrowser", "")
+			CallFunction("AttCloseFromManual", "SureBrowser", "")
 			
 			EndWait()
 		End If
