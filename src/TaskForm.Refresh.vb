@@ -26,9 +26,6 @@ Partial Friend Class TaskForm
 
 #End Region
 
-#Region "Controls"
-#End Region
-
 #Region "Form functions"
 
     Public Sub FillWhatList(ByRef box As System.Windows.Forms.ComboBox)
@@ -229,7 +226,7 @@ Partial Friend Class TaskForm
 
     Private Sub RefreshForm()
 
-        Dim tabVarSize, nApproved, n As Int32
+        Dim logTabSize, nApproved, n As Int32
         Dim logText As String
         Dim userId, formattedLogTime As String
         Dim statusText As String
@@ -343,9 +340,7 @@ Partial Friend Class TaskForm
             masterTask = GetTabString("fmtTaskDep", 0, "TaskDepName")
             ' An empty dependency name is kept empty rather than followed by a space and the task
             ' information.
-            If masterTask = "" Then
-                masterTask = ""
-            Else
+            If masterTask <> "" Then
                 masterTask = masterTask & " " & GetTabString("fmtTaskDep", 0, "TaskInformation")
             End If
             FillComboListSingleValue(cmbDepTask, masterTask, True)
@@ -370,10 +365,10 @@ Partial Friend Class TaskForm
         ' Approval history is read only once a task has left ENTERED. For an ENTERED task, all
         ' four rows stay hidden.
         If txtTaskStatus.Text <> "ENTERED" Then
-            If CallFunction("_ris_BrowseInfo", "LogInfo", "Task" & "," & "COMPLETE") = YesNoCancel.Yes Then
-                tabVarSize = GetTabSize("LogInfo")
+            If CallFunction("_ris_BrowseInfo", "LogInfo", "Task,COMPLETE") = YesNoCancel.Yes Then
+                logTabSize = GetTabSize("LogInfo")
                 nApproved = 0
-                For iLogTab = 0 To tabVarSize - 1
+                For iLogTab = 0 To logTabSize - 1
                     statusText = GetTabString("LogInfo", iLogTab, "LogFunc")
                     If statusText = "Approve" Then
                         logText = GetTabString("LogInfo", iLogTab, "LogText")
