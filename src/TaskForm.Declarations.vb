@@ -80,10 +80,6 @@ Partial Class TaskForm
     Private lblApproved(4) As System.Windows.Forms.Label
     Private txtApproved(4) As System.Windows.Forms.Label
     Private nTaskVarFields As Integer = 0
-    ' DESC
-    ' SOLU
-    ' DOCU
-    ' REMI
 
     Private txtDefaultDescription As String
 

@@ -1,7 +1,5 @@
 Partial Friend Class TaskForm
 	Inherits System.Windows.Forms.Form
-	'Reminder information
-	'Solution information
 
 	Public Enum YesNoCancel As Integer
 		Yes = 1
@@ -10,17 +8,17 @@ Partial Friend Class TaskForm
 	End Enum
 	
 	Private Sub cmbToDo_Change() Handles cmbToDo.TextChanged, cmbToDo.SelectedIndexChanged
-		Dim sNameCmb As String
 		Dim sNameTxt As String
+		Dim sNameCmb As String
 		'Only if the name is really changed.
 		If cmbToDo.Text <> "" Then
 			'Keep name before change
-			sNameCmb = txtTaskName.Text
+			sNameTxt = txtTaskName.Text
 			'Get the task name
-			sNameTxt = GetTaskName(cmbToDo.Text)
+			sNameCmb = GetTaskName(cmbToDo.Text)
 			'Determine current selected task name from cmbToDo to make sure that
 			'the first part of the name is already included in there.
-			If sNameCmb <> (Strings.Left(sNameTxt, Len(txtTaskName.Text))) Then
+			If sNameTxt <> Strings.Left(sNameCmb, Len(txtTaskName.Text)) Then
 				' Every path that calls StartWait reaches EndWait below, whether or not the task
 				' is found.
 				StartWait()
