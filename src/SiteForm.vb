@@ -220,27 +220,27 @@ Public Class SiteForm
     End Sub
 
     ''' <summary>
-    ''' Here inx is a table row index and slot the number of its controls. The checks run in this
+    ''' Here row is a table row index and slot the number of its controls. The checks run in this
     ''' order: mandatory, size, then number or date format. The first failure shows a message and
     ''' returns False. Boolean fields are never checked as mandatory.
     ''' </summary>
-    Private Function CheckFieldData(ByVal inx As Integer, ByVal slot As Integer) As Boolean
+    Private Function CheckFieldData(ByVal row As Integer, ByVal slot As Integer) As Boolean
         Dim varname As String
         Dim varsize As String, varsizeint As Integer
         Dim vardescr As String
         Dim vartype As String
         Dim varme As Boolean
 
-        varname = TaskForm.GetTabString("fmtTaskVariable", inx, "TaskVarName")
-        vardescr = TaskForm.GetTabString("fmtTaskVariable", inx, "TaskVarDescr")
-        vartype = TaskForm.GetTabString("fmtTaskVariable", inx, "TaskVarType")
-        varsize = TaskForm.GetTabString("fmtTaskVariable", inx, "TaskVarSize")
+        varname = TaskForm.GetTabString("fmtTaskVariable", row, "TaskVarName")
+        vardescr = TaskForm.GetTabString("fmtTaskVariable", row, "TaskVarDescr")
+        vartype = TaskForm.GetTabString("fmtTaskVariable", row, "TaskVarType")
+        varsize = TaskForm.GetTabString("fmtTaskVariable", row, "TaskVarSize")
         If Len(varsize) > 0 Then
             varsizeint = Val(varsize)
         Else
             varsizeint = 0
         End If
-        varme = TaskForm.BoolVal(TaskForm.GetTabString("fmtTaskVariable", inx, "TaskVarME"))
+        varme = TaskForm.BoolVal(TaskForm.GetTabString("fmtTaskVariable", row, "TaskVarME"))
 
         If varme Then
             If vartype = "6" Then
@@ -525,7 +525,7 @@ Public Class SiteForm
         cmbCustom_Change(7)
     End Sub
     Private Sub cmbCustom8_Change() Handles cmbCustom8.TextChanged
-        cmbCustom_Change(1)
+        cmbCustom_Change(8)
     End Sub
     Private Sub cmbCustom9_Change() Handles cmbCustom9.TextChanged
         cmbCustom_Change(9)
