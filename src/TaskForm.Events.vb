@@ -399,7 +399,7 @@ Partial Friend Class TaskForm
 			If txtInformation.Text = txtDefaultDescription Then
 				txtInformation.Text = ""
 			End If
-			txtDefaultDescription = GetInfoNew(cmbTaskType.Text, "PRB")
+			txtDefaultDescription = GetInfoNew(cmbTaskType.Text, InfoType_Description)
 			If txtInformation.Text = "" Then
 				txtInformation.Text = txtDefaultDescription
 			End If
@@ -415,7 +415,7 @@ Partial Friend Class TaskForm
 					txtSolution = ""
 				End If
 			End If
-			txtDefaultSolution = GetInfoNew(cmbTaskType.Text, "SOL")
+			txtDefaultSolution = GetInfoNew(cmbTaskType.Text, InfoType_Solution)
 			If optSolution.Checked Then 
 				If txtInformation.Text = "" Then
 					txtInformation.Text = txtDefaultSolution

@@ -105,7 +105,7 @@ Partial Friend Class TaskForm
 			'Need to save the default solution, because when we need to save
 			'it and the user pressed save button but did not move out of the tab
 			'it was not saved.
-			txtDefaultSolution = GetInfoNew(cmbTaskType.Text, "SOL")
+			txtDefaultSolution = GetInfoNew(cmbTaskType.Text, InfoType_Solution)
 			' Because this assignment fires TextChanged, the default solution counts as a change.
 			txtInformation.Text = txtDefaultSolution
 		End If

@@ -7,19 +7,7 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 Partial Friend Class TaskForm
 	Inherits System.Windows.Forms.Form
 
-    ' -------------------------------------------------------------------------
-    '   Properties proper to the TaskForm
-    ' -------------------------------------------------------------------------
-
-    ' -------------------------------------------------------------------------
-    '   Global variables used for calling SURE functions
-    ' -------------------------------------------------------------------------
-
-    ' -------------------------------------------------------------------------
-    '   Constants used for normalisation and tracking
-    ' -------------------------------------------------------------------------
-
-    Private curHandle As String         ' Current selected instruction
+    Private curHandle As String         ' Current handle type: the list the handler is chosen from
 
     ' -------------------------------------------------------------------------
     '   CallFunction() ----------------------------------------------------------
@@ -484,25 +472,25 @@ Partial Friend Class TaskForm
             ' is ignored until the loaded flag is reset, so the cache is per info type, not per
             ' task.
             If Not bDescriptionLoaded Then
-                txtDescription = GetInfoNew(itemName, "PRB")
+                txtDescription = GetInfoNew(itemName, InfoType_Description)
                 bDescriptionLoaded = True
             End If
             txtInformation.Text = txtDescription
         ElseIf curInfo = InfoType_Documentation Then
             If Not bDocumentationLoaded Then
-                txtDocumentation = GetInfoNew(itemName, "DOC")
+                txtDocumentation = GetInfoNew(itemName, InfoType_Documentation)
                 bDocumentationLoaded = True
             End If
             txtInformation.Text = txtDocumentation
         ElseIf curInfo = InfoType_Reminder Then
             If Not bReminderLoaded Then
-                txtReminder = GetInfoNew(itemName, "REM")
+                txtReminder = GetInfoNew(itemName, InfoType_Reminder)
                 bReminderLoaded = True
             End If
             txtInformation.Text = txtReminder
         ElseIf curInfo = InfoType_Solution Then
             If Not bSolutionLoaded Then
-                txtSolution = GetInfoNew(itemName, "SOL")
+                txtSolution = GetInfoNew(itemName, InfoType_Solution)
                 bSolutionLoaded = True
             End If
             txtInformation.Text = txtSolution
