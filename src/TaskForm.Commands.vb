@@ -387,7 +387,7 @@ NotFound:
             bConnected = ConnectToSURE()
             If Not bConnected Then
                 ' Only Cancel ends the program. Any other reply retries the connection.
-                If MsgBox("Cannot conncet to SURE", MsgBoxStyle.OkCancel Or MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2, "Connectie SURE") = MsgBoxResult.Cancel Then
+                If MsgBox("Cannot conncet to SURE", MsgBoxStyle.RetryCancel Or MsgBoxStyle.Critical Or MsgBoxStyle.DefaultButton2, "Connectie SURE") = MsgBoxResult.Cancel Then
                     End
                 End If
             End If
